@@ -92,8 +92,8 @@ Public Class Settings
 
     ''' <summary>
     ''' Imports an INI file: a [Name] line starts a section, and each Key=Value line under it is
-    ''' saved (the value is the text after the first '=', both trimmed); blank lines and ';' comments are passed
-    ''' over. False where the file can't be read.
+    ''' saved (the value is the text after the first '=', both trimmed); blank lines and ';'
+    ''' comments are passed over. False where the file can't be read.
     ''' </summary>
     Public Function ConvertINI(ByVal IniFile As String) As Boolean
         Dim asLines() As String
