@@ -158,8 +158,9 @@ Public Class frmSettings
         Me.Height = moXML.GetSettingInt("Settings", "FormHeight", 464)
 
         ' WindowState is applied after the bounds, so a window saved as maximized still returns to
-        ' its last normal bounds when restored.
-        Me.WindowState = CType(moXML.GetSettingInt("Settings", "WindowState", 0), FormWindowState)
+        ' its last normal bounds when restored. A window saved as minimized opens in the Normal state.
+        Dim iState As Integer = moXML.GetSettingInt("Settings", "WindowState", 0)
+        If iState <> FormWindowState.Minimized Then Me.WindowState = CType(iState, FormWindowState)
 
     End Sub
 

@@ -49,7 +49,7 @@ namespace RESummationVB {
             // Virtual is required for DefineMethodOverride to bind this method to the interface
             // slot.
             CalculateMethod = resultBuilder.DefineMethod("CalculateSummation",
-                    MethodAttributes.Virtual,
+                    MethodAttributes.Public | MethodAttributes.Virtual,
                     resultValueType, emptyTypeArray);
             CalculateMethodIL = CalculateMethod.GetILGenerator();
 

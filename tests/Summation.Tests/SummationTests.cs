@@ -1,4 +1,6 @@
+using System;
 using System.IO;
+using System.Reflection;
 using Xunit;
 
 // Each part saves its DLL to the working directory, so each keeps its tests in one class: the tests
@@ -32,6 +34,9 @@ public class RESummationVBTests {
         Assert.Equal ( 6, oSummation.PerformSummation ( 3 ) );
         Assert.Equal ( 5050, oSummation.PerformSummation ( 100 ) );
         Assert.True ( File.Exists ( "RESummation_VB.dll" ) );
+        // The saved class is public to its callers, and so is its method.
+        Type oType = Assembly.LoadFile ( Path.GetFullPath ( "RESummation_VB.dll" ) ).GetType ( "GenerateSummation" );
+        Assert.Equal ( 5050, oType.GetMethod ( "CalculateSummation" ).Invoke ( Activator.CreateInstance ( oType ), null ) );
     }
 
     [Fact]
