@@ -1,5 +1,4 @@
 using System;
-using System.Linq;
 using System.Reflection;
 using System.Reflection.Emit;
 using System.Threading;
@@ -57,7 +56,7 @@ namespace RESummationVB {
             // The sum is unrolled into one Ldc_I4/Add pair per value, so IL size grows linearly
             // with the seed. A negative seed emits no pairs and the method returns 0. A seed of 3
             // emits 0+0+1+2+3 = 6.
-            for (i = 0; i <= iSummationSeed; i = checked(i + 1)) {   // Loop from 0 to "iSummationSeed"
+            for (i = 0; i <= iSummationSeed; i++) {                  // Loop from 0 to "iSummationSeed"
                 CalculateMethodIL.Emit(OpCodes.Ldc_I4, i);           // stack == 0 i
                 CalculateMethodIL.Emit(OpCodes.Add);                 // add it together!
             }                                                       // Return the sum
