@@ -96,9 +96,7 @@ Public Class frmSettings
 
         txtSections.Text = "Section Names:"
 
-        Dim iMax As Integer = asSections.GetUpperBound(0)
-
-        For iIdx = asSections.GetLowerBound(0) To iMax
+        For iIdx = asSections.GetLowerBound(0) To asSections.GetUpperBound(0)
             txtSections.Text = txtSections.Text & ControlChars.CrLf & asSections(iIdx)
         Next
 
