@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1 to 8 through frmSettings' own handlers, on a shown form (a display is needed: xvfb-run).
+''' The window's jobs through its own handlers, on a shown form (a display is needed: xvfb-run).
 ''' Browse, and the paths that show a message box, open a modal box and are left to a person.
 ''' </summary>
 Public Class frmSettingsTests
@@ -33,7 +33,7 @@ Public Class frmSettingsTests
     End Sub
 
     <Fact>
-    Public Sub Job1_WindowOpensAtTheBoundsSavedAtItsLastClose()
+    Public Sub WindowOpensAtTheBoundsSavedAtItsLastClose()
         Assert.Equal(New Drawing.Point(10, 10), moForm.Location)
         moForm.Bounds = New Drawing.Rectangle(40, 50, 320, 480)
         moForm.Close()
@@ -43,7 +43,7 @@ Public Class frmSettingsTests
     End Sub
 
     <Fact>
-    Public Sub Job2And3_SaveSettingThenGetSettingAsStringOrInteger()
+    Public Sub SaveSettingThenGetSettingAsStringOrInteger()
         Click(moForm.btnSaveSetting, "My Section", "Name", "abc")
         Assert.Equal("abc", Saved.GetSettingStr("My Section", "Name", ""))
         moForm.chkInteger.Checked = True
@@ -63,7 +63,7 @@ Public Class frmSettingsTests
     End Sub
 
     <Fact>
-    Public Sub Job4To6_DeleteAKeyOrASectionAndListKeysAndSections()
+    Public Sub DeleteAKeyOrASectionAndListKeysAndSections()
         Click(moForm.btnSaveSetting, "A", "One", "1")
         Click(moForm.btnSaveSetting, "A", "Two", "2")
         Click(moForm.btnSaveSetting, "B", "Three", "3")
@@ -79,7 +79,7 @@ Public Class frmSettingsTests
     End Sub
 
     <Fact>
-    Public Sub Job8_ConvertINIImportsSectionsAndKeys()
+    Public Sub ConvertINIImportsSectionsAndKeys()
         File.WriteAllLines(msIniFile, {"; a comment", "[First Section]", "Path = C:\a=b", "", "[Empty]"})
         moForm.txtINIFile.Text = msIniFile
         moForm.btnConvert.PerformClick()
